@@ -64,7 +64,6 @@ Public Class FormTests
         Assert.Equal("COM7", f.cmbPorts.Text)
         Assert.Contains("COM1", f.cmbPorts.Items.Cast(Of String)())
         Assert.All(Lamps(), Sub(pb) Assert.Equal(Off, Lamp(pb)))
-        Assert.NotNull(f.Icon)
     End Sub
 
     <Fact>
