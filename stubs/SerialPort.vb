@@ -3,7 +3,6 @@
 ' -p:Stubs=true this class of the root namespace takes the place of System.IO.Ports.SerialPort in
 ' frmMain and Comm. It offers COM1 only. The module sits at address 01; its inputs start from the
 ' environment variable DIO_INPUTS (one hex digit, bit n = input n on) and a test may set Inputs.
-Imports System.Threading
 
 Public Class SerialPort
     Public Shared Inputs As Byte = Convert.ToByte(If(Environment.GetEnvironmentVariable("DIO_INPUTS"), "0"), 16)
@@ -58,9 +57,9 @@ Public Class SerialPort
         If Not IsOpen Then Throw New InvalidOperationException("The port is closed.")
         Dim strReply As String = Answer(strText)
         If strReply Is Nothing Then Exit Sub
-        ThreadPool.QueueUserWorkItem(
+        Threading.ThreadPool.QueueUserWorkItem(
             Sub()
-                Thread.Sleep(5)
+                Threading.Thread.Sleep(5)
                 If Not IsOpen Then Exit Sub
                 SyncLock received
                     received.AddRange(Text.Encoding.ASCII.GetBytes(strReply & CheckSum(strReply) & vbCr))
