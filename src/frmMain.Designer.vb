@@ -33,8 +33,8 @@ Partial Class frmMain
         Me.imgIn1 = New System.Windows.Forms.PictureBox()
         Me.imgIn2 = New System.Windows.Forms.PictureBox()
         Me.imgOut2 = New System.Windows.Forms.PictureBox()
-        Me.txtReceiveDelay = New System.Windows.Forms.TextBox()
-        Me.txtSendDelay = New System.Windows.Forms.TextBox()
+        Me.txtReadDelay = New System.Windows.Forms.TextBox()
+        Me.txtReadInterval = New System.Windows.Forms.TextBox()
         Me.txtSend = New System.Windows.Forms.TextBox()
         Me.txtReceive = New System.Windows.Forms.TextBox()
         Me.btTestPoint = New System.Windows.Forms.Button()
@@ -168,27 +168,27 @@ Partial Class frmMain
         Me.imgOut2.TabIndex = 4
         Me.imgOut2.TabStop = False
         '
-        'txtReceiveDelay
+        'txtReadDelay
         '
-        Me.txtReceiveDelay.Font = New System.Drawing.Font("宋体", 10.5!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
-        Me.txtReceiveDelay.Location = New System.Drawing.Point(242, 51)
-        Me.txtReceiveDelay.MaxLength = 3
-        Me.txtReceiveDelay.Name = "txtReceiveDelay"
-        Me.txtReceiveDelay.Size = New System.Drawing.Size(55, 23)
-        Me.txtReceiveDelay.TabIndex = 20
-        Me.txtReceiveDelay.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
-        Me.ToolTip1.SetToolTip(Me.txtReceiveDelay, "50-100")
+        Me.txtReadDelay.Font = New System.Drawing.Font("宋体", 10.5!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
+        Me.txtReadDelay.Location = New System.Drawing.Point(242, 51)
+        Me.txtReadDelay.MaxLength = 3
+        Me.txtReadDelay.Name = "txtReadDelay"
+        Me.txtReadDelay.Size = New System.Drawing.Size(55, 23)
+        Me.txtReadDelay.TabIndex = 20
+        Me.txtReadDelay.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.ToolTip1.SetToolTip(Me.txtReadDelay, "50-100")
         '
-        'txtSendDelay
+        'txtReadInterval
         '
-        Me.txtSendDelay.Font = New System.Drawing.Font("宋体", 10.5!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
-        Me.txtSendDelay.Location = New System.Drawing.Point(242, 12)
-        Me.txtSendDelay.MaxLength = 4
-        Me.txtSendDelay.Name = "txtSendDelay"
-        Me.txtSendDelay.Size = New System.Drawing.Size(55, 23)
-        Me.txtSendDelay.TabIndex = 23
-        Me.txtSendDelay.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
-        Me.ToolTip1.SetToolTip(Me.txtSendDelay, "300-1000")
+        Me.txtReadInterval.Font = New System.Drawing.Font("宋体", 10.5!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
+        Me.txtReadInterval.Location = New System.Drawing.Point(242, 12)
+        Me.txtReadInterval.MaxLength = 4
+        Me.txtReadInterval.Name = "txtReadInterval"
+        Me.txtReadInterval.Size = New System.Drawing.Size(55, 23)
+        Me.txtReadInterval.TabIndex = 23
+        Me.txtReadInterval.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.ToolTip1.SetToolTip(Me.txtReadInterval, "300-1000")
         '
         'txtSend
         '
@@ -401,8 +401,8 @@ Partial Class frmMain
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(347, 227)
         Me.Controls.Add(Me.txtID)
-        Me.Controls.Add(Me.txtReceiveDelay)
-        Me.Controls.Add(Me.txtSendDelay)
+        Me.Controls.Add(Me.txtReadDelay)
+        Me.Controls.Add(Me.txtReadInterval)
         Me.Controls.Add(Me.txtSend)
         Me.Controls.Add(Me.txtReceive)
         Me.Controls.Add(Me.btFlash)
@@ -452,8 +452,8 @@ Partial Class frmMain
     Friend WithEvents imgIn1 As PictureBox
     Friend WithEvents imgIn2 As PictureBox
     Friend WithEvents imgOut2 As PictureBox
-    Friend WithEvents txtReceiveDelay As TextBox
-    Friend WithEvents txtSendDelay As TextBox
+    Friend WithEvents txtReadDelay As TextBox
+    Friend WithEvents txtReadInterval As TextBox
     Friend WithEvents txtSend As TextBox
     Friend WithEvents txtReceive As TextBox
     Friend WithEvents btTestPoint As Button

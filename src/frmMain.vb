@@ -115,10 +115,8 @@ Public Class frmMain
         nReadInterval = My.Settings.ReadInterval
 
         txtID.Text = strID
-        ' txtSendDelay holds the poll interval and txtReceiveDelay holds the receive gap, the
-        ' reverse of what the names suggest.
-        txtSendDelay.Text = nReadInterval
-        txtReceiveDelay.Text = nReadDelay
+        txtReadInterval.Text = nReadInterval
+        txtReadDelay.Text = nReadDelay
         cmbPorts.Text = strPortName
     End Sub
 
@@ -293,19 +291,19 @@ Public Class frmMain
         strPortName = cmbPorts.Text
         comPort.PortName = strPortName
 
-        nReadInterval = ParseInteger(txtSendDelay.Text)
-        nReadDelay = ParseInteger(txtReceiveDelay.Text)
+        nReadInterval = ParseInteger(txtReadInterval.Text)
+        nReadDelay = ParseInteger(txtReadDelay.Text)
 
         ' Out-of-range entries fall back to defaults, keeping the ranges shown in the tooltips:
         ' 300–1000 for the poll interval and 50–100 for the receive gap.
         If nReadInterval < 300 OrElse nReadInterval > 1000 Then nReadInterval = 350
         If nReadDelay < 50 OrElse nReadDelay > 100 Then nReadDelay = 80
 
-        txtReceiveDelay.Text = nReadDelay
+        txtReadDelay.Text = nReadDelay
         ' This gap decides when a frame without a trailing 0D is treated as finished.
         timer_Port.Interval = nReadDelay
 
-        txtSendDelay.Text = nReadInterval
+        txtReadInterval.Text = nReadInterval
 
         Dim strBuffer As String = txtID.Text.ToUpper
         ' The address must be two hex characters. It is uppercased first so it goes into commands

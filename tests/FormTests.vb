@@ -50,8 +50,8 @@ Public Class FormTests
 
     Private Sub Open(ByVal strID As String, ByVal strInterval As String, ByVal strDelay As String)
         f.txtID.Text = strID
-        f.txtSendDelay.Text = strInterval
-        f.txtReceiveDelay.Text = strDelay
+        f.txtReadInterval.Text = strInterval
+        f.txtReadDelay.Text = strDelay
         f.cmbPorts.Text = "COM1"
         f.btOpen.PerformClick()
     End Sub
@@ -59,8 +59,8 @@ Public Class FormTests
     <Fact>
     Public Sub Start_LoadsSettingsAndShowsLampsOff()
         Assert.Equal("03", f.txtID.Text)
-        Assert.Equal("420", f.txtSendDelay.Text)
-        Assert.Equal("70", f.txtReceiveDelay.Text)
+        Assert.Equal("420", f.txtReadInterval.Text)
+        Assert.Equal("70", f.txtReadDelay.Text)
         Assert.Equal("COM7", f.cmbPorts.Text)
         Assert.Contains("COM1", f.cmbPorts.Items.Cast(Of String)())
         Assert.All(Lamps(), Sub(pb) Assert.Equal(Off, Lamp(pb)))
@@ -72,8 +72,8 @@ Public Class FormTests
         Assert.True(f.comPort.IsOpen)
         Assert.True(f.btTestModule.Enabled AndAlso f.btTestPoint.Enabled AndAlso f.btFlash.Enabled AndAlso f.btClose.Enabled)
         Assert.False(f.btOpen.Enabled)
-        Assert.Equal("350", f.txtSendDelay.Text)
-        Assert.Equal("80", f.txtReceiveDelay.Text)
+        Assert.Equal("350", f.txtReadInterval.Text)
+        Assert.Equal("80", f.txtReadDelay.Text)
         Assert.Equal("0A", Main.strID)
     End Sub
 
