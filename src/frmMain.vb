@@ -15,8 +15,6 @@ Public Class frmMain
         ' Every branch below reads the first character, so an empty packet must return here.
         If strPureData = "" Then Exit Sub
 
-        Dim nInput As Integer
-
         Select Case nTestStatus
             Case TestStatus.SingleModule
                 If strPureData.Substring(0, 1) = "!" Then
@@ -27,9 +25,7 @@ Public Class frmMain
 
                     ' Outputs 0–3 should mirror inputs 0–3. When they already match, nothing is
                     ' sent, so a steady state is not written back on every poll.
-                    nInput = bOutputStatus And &HF
-
-                    If nInput = bInputStatus Then
+                    If (bOutputStatus And &HF) = bInputStatus Then
                         Exit Sub
                     End If
 
@@ -152,17 +148,13 @@ Public Class frmMain
     End Sub
 
     Private Function GetInputByte(ByVal strData As String) As Byte
-        Dim strHexChars As String = strData.Substring(3, 2)
         ' Characters 3–4 hold the input field. It is inverted and masked to four bits, so a field
         ' of 0E gives 1, with only input 0 lit.
-        Dim bInput As Byte = Not TwoHexCharsToByte(strHexChars, False) And &HF
-        Return bInput
+        Return Not TwoHexCharsToByte(strData.Substring(3, 2), False) And &HF
     End Function
 
     Private Function GetOutputByte(ByVal strData As String) As Byte
-        Dim strHexChars As String = strData.Substring(1, 2)
-        Dim bOutput As Byte = TwoHexCharsToByte(strHexChars, False)
-        Return bOutput
+        Return TwoHexCharsToByte(strData.Substring(1, 2), False)
     End Function
 
     ''' <summary>
